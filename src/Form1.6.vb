@@ -62,6 +62,52 @@ Partial Public Class Form1
 
     '-----------------------------------------------------------------------------
 
+    Private Sub ChNamBox_SelectedIndexChanged(ByVal sender As Object, _
+        ByVal e As System.EventArgs) Handles ChNamBox.SelectedIndexChanged
+
+        'triggered when a channel is selected
+        Dim varlist(vnumax) As String
+
+        x = CShort(ChNamBox.SelectedIndex)
+        ' -1 occurs when ChNamBox is cleared in code.
+        If x < 0 Then Exit Sub
+
+        genum = CByte(x)
+        ChNam.Text = cleanx(ChNamBox.Items.Item(CInt(genum)))
+        ChVar.Text = "variant"
+        '---------------
+        ' A leading "%" marks a generic name whose code picks its variant group.
+        Var = genam(catnum, genum).StartsWith("%")
+        If Var Then
+            vnum1 = getcode(genam(catnum, genum))
+            For i = 0 To vnumax
+                varlist(i) = varnam(vnum1, i)
+            Next
+            chg_box(varlist, varlen(vnum1), ChVarBox)
+        Else
+            chg_box(varlist, 0, ChVarBox)
+        End If
+        '---------------
+        If cgv > 3 Then
+            chgch()
+            Exit Sub
+        End If
+        '---------------
+        cgv = 2
+        chgch()
+        resetFS()
+        '---------------
+        Const state As Byte = 3
+        ' With addel 1 the Add button adds this channel.
+        addel = 1
+        butn(state, AddBton)
+        ChNamBox.BackColor = boxcolorY
+
+        Exit Sub
+    End Sub
+
+    '-----------------------------------------------------------------------------
+
     Private Sub ChVarBox_SelectedIndexChanged(ByVal sender As Object, _
         ByVal e As System.EventArgs) Handles ChVarBox.SelectedIndexChanged
 
