@@ -123,7 +123,8 @@ NxtK:
                 shosta(x) = ystr
             Next
             If DEMO Then
-                shlen = 100
+                ' The demo keeps at most 100 of the shows read.
+                shlen = Math.Min(x, 100)
             Else
                 ' On "##", x equals the number of shows read. Without it the loop ends with x =
                 ' shmax + 1.
