@@ -13,7 +13,8 @@ Partial Public Class Form1
                 k = fav(i, 1)
                 m = fav(i, 2)
                 n = fav(i, 3)
-                zstr = varnumSD(m, n) & "   " & varnumHD(m, n)
+                ' A favorite is a variant when its channel name starts with "%", as in FavBox.
+                If genam(ix, k).StartsWith("%") Then zstr = varnumSD(m, n) & "   " & varnumHD(m, n) Else zstr = genumSD(ix, k) & "   " & genumHD(ix, k)
                 len = favnam(i).Length
                 ' Names under 8 characters get an extra tab so the numbers line up in one column.
                 If len < 8 Then ystr = vbTab & "  " Else ystr = "  "
