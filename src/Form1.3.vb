@@ -42,6 +42,9 @@ Partial Public Class Form1
         Me.MenuItemF3_1 = New System.Windows.Forms.MenuItem
         Me.MenuItemF3_2 = New System.Windows.Forms.MenuItem
         Me.MenuItemF4 = New System.Windows.Forms.MenuItem
+        Me.MenuItemD = New System.Windows.Forms.MenuItem
+        Me.MenuItemD1 = New System.Windows.Forms.MenuItem
+        Me.MenuItemD2 = New System.Windows.Forms.MenuItem
         Me.MenuItemH = New System.Windows.Forms.MenuItem
         Me.MenuItemH1 = New System.Windows.Forms.MenuItem
         Me.MenuItemH2 = New System.Windows.Forms.MenuItem
@@ -260,7 +263,7 @@ Partial Public Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemF, Me.MenuItemH})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemF, Me.MenuItemD, Me.MenuItemH})
         '
         'MenuItemF
         '
@@ -310,9 +313,25 @@ Partial Public Class Form1
         Me.MenuItemF4.Index = 3
         Me.MenuItemF4.Text = "Print Preview"
         '
+        'MenuItemD
+        '
+        Me.MenuItemD.Index = 1
+        Me.MenuItemD.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemD1, Me.MenuItemD2})
+        Me.MenuItemD.Text = "Database"
+        '
+        'MenuItemD1
+        '
+        Me.MenuItemD1.Index = 0
+        Me.MenuItemD1.Text = "No. of Channels"
+        '
+        'MenuItemD2
+        '
+        Me.MenuItemD2.Index = 1
+        Me.MenuItemD2.Text = "No. of Shows"
+        '
         'MenuItemH
         '
-        Me.MenuItemH.Index = 1
+        Me.MenuItemH.Index = 2
         Me.MenuItemH.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemH1, Me.MenuItemH2, Me.MenuItemH3})
         Me.MenuItemH.Text = "Help"
         '

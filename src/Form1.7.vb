@@ -55,12 +55,12 @@ Partial Public Class Form1
         MsgBox(printstr, MsgBoxStyle.OkOnly, "Print Preview")
     End Sub
 
-    Private Sub MenuItemD1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemD1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemD1.Click
         printstr = "No. of Channels = " & gvlen
         MsgBox(printstr, MsgBoxStyle.OkOnly, "Database Size")
     End Sub
 
-    Private Sub MenuItemD2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemD2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemD2.Click
         printstr = "No. of Shows = " & shlen
         MsgBox(printstr, MsgBoxStyle.OkOnly, "Database Size")
     End Sub

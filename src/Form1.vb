@@ -47,6 +47,9 @@ Partial Public Class Form1
     Friend WithEvents MenuItemH1 As System.Windows.Forms.MenuItem
     Friend WithEvents ShverLab As System.Windows.Forms.Label
     Friend WithEvents MenuItemH As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemD As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemD1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemD2 As System.Windows.Forms.MenuItem
     Friend WithEvents versionLabel As System.Windows.Forms.Label
     Friend WithEvents DverLab As System.Windows.Forms.Label
     Friend WithEvents RadioShow As System.Windows.Forms.RadioButton
