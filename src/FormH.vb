@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Help > Help Info: shows the text of the user guide, read-only and scrollable. FormL shows the
 ''' licence the same way. The file is read when the form loads.
@@ -53,7 +51,7 @@ Public Class FormH
 #End Region
 
     Private Sub FormH_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        TextBox1.Text = File.ReadAllText(fnam)
+        TextBox1.Text = System.IO.File.ReadAllText(fnam)
     End Sub
 
 End Class
