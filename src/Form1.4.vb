@@ -41,9 +41,9 @@ Partial Public Class Form1
         day7 = 0
         yr = 0
         Try
-            mnth = Month(DateString)
-            day31 = Day(DateString)
-            day7 = Weekday(DateString)
+            mnth = Month(Today)
+            day31 = Day(Today)
+            day7 = Weekday(Today)
             ' Weekday counts Sunday as 1, so this maps Monday to 1 through Sunday to 7, the index
             ' used into dow().
             If day7 < 2 Then
@@ -51,7 +51,7 @@ Partial Public Class Form1
             Else
                 day7 -= 1
             End If
-            yr = Year(DateString)
+            yr = Year(Today)
             ' Mons is indexed from 0, hence mnth - 1.
             datestr = dow(day7) & "   " & Mons(mnth - 1) & " " & CStr(day31) _
                         & ", " & CStr(yr)
@@ -339,7 +339,7 @@ Partial Public Class Form1
         m = 255
         cc = False
         'find appropriate sort-array index for the ID
-        If ln < 2 Then Return 255
+        If ln < 1 Then Return 255
         For j = 0 To (ln - 1)
             If xx = listx.Items(j) Then cc = True : m = j : Exit For
         Next
@@ -350,18 +350,18 @@ Partial Public Class Form1
     End Function
     '-- search an Object array from 0 to ln for a matching string (xs)
     '   or until a null string (ln+1). Return array index if sucessful.
-    '   Set ccx: string found (T) or not found (F)
-    '   A return of -1 indicates cc still unknown (shouldn't happen)
+    '   Set cc: string found (T) or not found (F)
+    '   A return of -1 indicates not found
     '   A return of -2 indicates a input error (ln  is < 1)
     Private Function search1D(ByVal ar() As Object, ByVal ln As Object, ByVal xs As Object)
         Dim j As Byte
         If ln < 1 Then cc = False : Return -2
         For j = 0 To (ln - 1)
-            ' A match returns its index and leaves cc as it was. Only a full pass with no match
-            ' sets cc True, returning -1. An ln below 1 returns -2 with cc False.
-            If ar(j) = xs Then Return j
+            ' A match sets cc True and returns its index. A full pass with no match sets cc False,
+            ' returning -1. An ln below 1 returns -2 with cc False.
+            If ar(j) = xs Then cc = True : Return j
         Next
-        cc = True
+        cc = False
         Return -1
     End Function
 #End Region

@@ -385,6 +385,7 @@ NxtK:
             End If
         Catch ex As Exception
             filerr("error in <loadchex>: " & ex.Message)
+            Return
         End Try
         cc = True
     End Sub
@@ -438,6 +439,7 @@ NxtK:
                     End If
                 End If
             Next
+            plen = pmax + 1                       'a full table: every row was read
 
             Input(1, xstr)                        'should be ## at end
             If xstr <> "##" Then
@@ -446,6 +448,7 @@ NxtK:
 
         Catch ex As Exception
             filerr("error in <loadpat>: " & ex.Message)
+            Return
         End Try
 
         cc = True
@@ -485,8 +488,8 @@ NxtK:
         End If
         savhead(fnam)
         If cc Then
-            SavErrU = False
             savdata()                                   'stores globals
+            SavErrU = Not cc
         Else
             SavErrU = True
         End If

@@ -387,7 +387,7 @@ Partial Public Class Form1
                     ystr = xxstr
                     wstr = xxstr.ToLower
                     '---------
-                    If wstr.StartsWith(xstr) Then
+                    If wstr.StartsWith(xstr) And srlen <= stmax Then
                         'Get Gen name and all user-selected Var names
                         If zstr.EndsWith("+") Then ystr = ystr & " (" & CStr(i + 1) & ")"
                         ' The parallel arrays are filled at position srlen in match order, and
@@ -419,7 +419,7 @@ Partial Public Class Form1
                         ystr = clnall(zstr)
                         wstr = ystr.ToLower
                         '-------------------
-                        If wstr.StartsWith(xstr) Then
+                        If wstr.StartsWith(xstr) And srlen <= stmax Then
                             ' A variant whose cleaned text equals the generic name is skipped, so
                             ' the same entry is not listed twice.
                             If xxstr = ystr Then Continue For 'skip if same as GEN
@@ -485,7 +485,7 @@ Partial Public Class Form1
         End If  '==========================
 
         '-----------------
-        If cc Then  'successful search
+        If srlen > 0 Then  'successful search
             srchtxt = xstr '1 char longer than last search
             srchListBox.Visible = True
             NomLab.Visible = False
@@ -506,11 +506,13 @@ Partial Public Class Form1
     
     ''' <summary>
     ''' Adds one show match if its station is found in shostx, copying that station's category, name
-    ''' and variant indices. Otherwise srlen is not advanced, so the slot is reused.
+    ''' and variant indices. Otherwise srlen is not advanced, so the slot is reused. The list holds
+    ''' at most stmax + 1 matches.
     ''' </summary>
     Private Sub matsh(ByVal nam, ByVal sta)
         ' sets the Show Searl pointers -- cc=0: not found
 
+        If srlen > stmax Then Exit Sub
         l = srlen
         srchnam(l) = nam
         cc = False
@@ -906,7 +908,9 @@ Partial Public Class Form1
                 e.Graphics.DrawImage(memoryImage, 0, 0)
             Case Is = 2
                 ' Coordinates are in the printer page's default units, hundredths of an inch.
-                e.Graphics.DrawString(printstr, New Font("Courier New", 11), Brushes.Black, 35, 50)
+                Using prtFont As New Font("Courier New", 11)
+                    e.Graphics.DrawString(printstr, prtFont, Brushes.Black, 35, 50)
+                End Using
 
         End Select
 
@@ -922,6 +926,7 @@ Partial Public Class Form1
 
         Dim myGraphics As Graphics = Me.CreateGraphics()
         Dim s As Size = Me.Size
+        If memoryImage IsNot Nothing Then memoryImage.Dispose()
         memoryImage = New Bitmap(s.Width, s.Height, myGraphics)
         Dim memoryGraphics As Graphics = Graphics.FromImage(memoryImage)
 
@@ -933,6 +938,8 @@ Partial Public Class Form1
         ' Both device contexts must be released before either Graphics object is used again.
         myGraphics.ReleaseHdc(dc1)
         memoryGraphics.ReleaseHdc(dc2)
+        memoryGraphics.Dispose()
+        myGraphics.Dispose()
         Exit Sub
 
     End Sub

@@ -29,4 +29,23 @@ Public Class ShowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SearchesListNoMoreThanSixtyMatches()
+        Dim many = Sub(d As String)
+                       Dim main = Path.Combine(d, "chan88-Main-FiOS.telrenex")
+                       Dim names = Function(a As Integer) String.Join(vbLf, Enumerable.Range(a, 31).Select(Function(i) "Ch" & i))
+                       File.WriteAllText(main, File.ReadAllText(main).Replace("Bravo", names(1)).Replace("Nickelodeon", names(32)))
+                       Dim shows = Path.Combine(d, "chan88-Shows.telrenex")
+                       File.WriteAllText(shows, File.ReadAllText(shows).Replace("##", String.Concat(Enumerable.Range(1, 61).Select(Function(i) "The Show " & i & ",HBO" & vbLf)) & "##"))
+                   End Sub
+        Using h As New Harness(edit:=many)
+            h.C("srchbox").Text = "ch"
+            Assert.Equal(60, h.Items("srchListBox").Length)
+            CType(h.F("RadioShow"), RadioButton).Checked = True
+            h.C("srchbox").Text = "th"
+            Assert.Equal(60, h.Items("srchListBox").Length)
+            Assert.False(h.C("NomLab").Visible)
+        End Using
+    End Sub
+
 End Class

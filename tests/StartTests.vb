@@ -15,4 +15,17 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheDateShowsUnderADayFirstCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Using h As New Harness()
+                Assert.EndsWith(Today.ToString("MMM d, yyyy", Globalization.CultureInfo.InvariantCulture), h.C("DateLab").Text)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
 End Class

@@ -77,4 +77,28 @@ Public Class UserFileTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AFullPatchTableLoadsEveryRow()
+        Dim rows = String.Concat(Enumerable.Range(0, 100).Select(Function(i) vbLf & "0," & (i + 1) & ",-1," & (i Mod 15) & "," & (i \ 15) & ",""#"""))
+        Using h As New Harness(demo:=False, edit:=EditUser(Function(t) t.Replace("""<patches>""", """<patches>""" & rows)))
+            Assert.Empty(h.Alerts)
+            Assert.Equal(100, CInt(h.F("plen")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatFailsPartwayIsReportedNotSaved()
+        ' A category of 40 channels, the most it holds, has no slot for the extra check savdata writes.
+        Dim full = Sub(d As String)
+                       Dim main = Path.Combine(d, "chan88-Main-FiOS.telrenex")
+                       File.WriteAllText(main, File.ReadAllText(main).Replace("Bravo", String.Join(vbLf, Enumerable.Range(1, 38).Select(Function(i) "Ch" & i))))
+                   End Sub
+        Using h As New Harness(demo:=False, edit:=full)
+            h.Pick(7, 1)
+            CType(h.F("AddBton"), Button).PerformClick()
+            CType(h.F("SavBtn"), Button).PerformClick()
+            Assert.Equal("Action Performed: Data NOT Saved", h.Alerts.Last())
+        End Using
+    End Sub
+
 End Class
