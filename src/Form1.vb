@@ -167,52 +167,52 @@ Partial Public Class Form1
     Private stmax As Byte = 59
     Private shmax As Short = 799
     ''' <summary>
-    ''' Sized to match catmax (14) and gmax (39). VB upper bounds are inclusive, so this holds 15
-    ''' categories of 40 channels each, with indices running 0 to 14 and 0 to 39. Resize the arrays
-    ''' and the max fields together.
+    ''' Sized by catmax (14) and gmax (39). VB upper bounds are inclusive, so this holds 15
+    ''' categories of 40 channels each, with indices running 0 to 14 and 0 to 39. The max fields
+    ''' must stay above the arrays they size, since fields are set in the order written.
     ''' </summary>
-    Private genam(14, 39) As String
-    Private varnam(33, 33) As String
-    Private favnam(25) As String
+    Private genam(catmax, gmax) As String
+    Private varnam(vnumax, vnumax) As String
+    Private favnam(fmax) As String
     ''' <summary>
     ''' The search arrays below (srchnam, shostx, srcatx, srgenx, srvarx, shoix) all span 0 to stmax
     ''' (59). srlen should stay within that range.
     ''' </summary>
-    Private srchnam(59) As String
+    Private srchnam(stmax) As String
     ''' <summary>
     ''' shonam and shosta are parallel and hold 800 entries each (0 to shmax). That is why shmax and
     ''' shlen are Short rather than Byte.
     ''' </summary>
-    Private shonam(799) As String
-    Private shosta(799) As String
-    Private shostx(59) As String
-    Private srcatx(59) As Byte
-    Private srgenx(59) As Byte
-    Private srvarx(59) As Byte
+    Private shonam(shmax) As String
+    Private shosta(shmax) As String
+    Private shostx(stmax) As String
+    Private srcatx(stmax) As Byte
+    Private srgenx(stmax) As Byte
+    Private srvarx(stmax) As Byte
     Private srlen As Byte
-    Private chex(14, 39) As Byte
+    Private chex(catmax, gmax) As Byte
     Private plen As Byte
-    Private shoix(59, 2) As Byte
-    Private genlen(14) As Byte
-    Private varlen(33) As Byte
+    Private shoix(stmax, 2) As Byte
+    Private genlen(catmax) As Byte
+    Private varlen(vnumax) As Byte
     Private gvlen, shlen As Short
     ''' <summary>
     ''' The first bound matches fmax (25), giving 26 favourite slots with 4 bytes each.
     ''' </summary>
-    Private fav(25, 3) As Byte
+    Private fav(fmax, 3) As Byte
     Private favlen, cgv, addel, chent As Byte
-    Private genumSD(14, 39) As Short
-    Private genumHD(14, 39) As Short
+    Private genumSD(catmax, gmax) As Short
+    Private genumHD(catmax, gmax) As Short
     ''' <summary>
     ''' The second bound here follows vmax (31), while varnam's second bound follows vnumax (33).
     ''' The name table is therefore two slots wider than the number tables.
     ''' </summary>
-    Private varnumSD(33, 31) As Short
-    Private varnumHD(33, 31) As Short
+    Private varnumSD(vnumax, vmax) As Short
+    Private varnumHD(vnumax, vmax) As Short
     ''' <summary>
     ''' The first bound matches pmax (99), and so does xar.
     ''' </summary>
-    Private pnum(99, 4) As Short
+    Private pnum(pmax, 4) As Short
     Private ShowVer As String
     Private catx, catnum, genum, vnum1, vnum2, shxlen As Byte
     Private fnum As Short
