@@ -45,7 +45,7 @@ Partial Public Class Form1
                     filerr("missing @ index in <loadch>; ix=" & ix)
                     Return
                 End If
-                num = CByte(xstr.Remove(0, 1))                          'X3
+                num = CByte(xstr.Remove(0, 1))
                 For k = 0 To xlen(num) + 1
                     Input(1, xstr)
                     If xstr = "#" Then Exit For
@@ -71,7 +71,7 @@ Partial Public Class Form1
                     If xstr = "-" Then
                         filerr("spurious '-' in <loadch>")
                         Return
-                    End If                                         'X4
+                    End If
                     numHD(num, k) = CShort(xstr)
 NxtK:
                 Next
@@ -322,7 +322,7 @@ NxtK:
                 FavBox.Items.Add(xstr)                  'Add to list
 
                 'pass the data I/O last since during loads, names are displayed before fav nums are read
-                fav(i, 0) = y                           'cat                'X5
+                fav(i, 0) = y                           'cat
                 fav(i, 1) = z                           'gen
                 fav(i, 2) = u                           'vnum1
                 fav(i, 3) = v                           'vnum2
@@ -363,7 +363,7 @@ NxtK:
                     filerr("missing @ index in <loadchex>")
                     Return
                 End If
-                num = CByte(xstr.Remove(0, 1))              'X3
+                num = CByte(xstr.Remove(0, 1))
                 ' Each row must carry exactly genlen(i)+1 values, as savdata writes them. A
                 ' shorter row's "#" is consumed here, and the eol check below then reads the next
                 ' row's "@".
@@ -431,7 +431,7 @@ NxtK:
                     u = pnum(i, 3)
                     v = pnum(i, 4)
                     If Var Then
-                        varnumSD(u, v) = x          'X4
+                        varnumSD(u, v) = x
                         varnumHD(u, v) = y
                     Else
                         genumSD(u, v) = x
