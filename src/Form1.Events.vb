@@ -17,10 +17,10 @@ Partial Public Class Form1
         'WARNING changes to the code here may result in cascading updates
         ' so updates will be done only in block "cat_set()" where needed
 
-        x = CShort(CatBox.SelectedIndex)
+        x = CatBox.SelectedIndex
         ' SelectedIndex is -1 whenever the selection is cleared in code.
         If x < 0 Then Exit Sub
-        catnum = CByte(x)
+        catnum = x
         CatNam.Text = CatBox.SelectedItem
         '---------------
         For i = 0 To gmax
@@ -68,12 +68,12 @@ Partial Public Class Form1
         'triggered when a channel is selected
         Dim varlist(vnumax) As String
 
-        x = CShort(ChNamBox.SelectedIndex)
+        x = ChNamBox.SelectedIndex
         ' -1 occurs when ChNamBox is cleared in code.
         If x < 0 Then Exit Sub
 
-        genum = CByte(x)
-        ChNam.Text = cleanx(ChNamBox.Items.Item(CInt(genum)))
+        genum = x
+        ChNam.Text = cleanx(ChNamBox.Items.Item(genum))
         ChVar.Text = "variant"
         '---------------
         ' A leading "%" marks a generic name whose code picks its variant group.
@@ -113,14 +113,14 @@ Partial Public Class Form1
 
         'triggered when variant is selected
 
-        x = CShort(ChVarBox.SelectedIndex)
+        x = ChVarBox.SelectedIndex
         ' -1 occurs when ChVarBox is cleared from search or favourites.
         If x < 0 Then Exit Sub
 
-        vnum2 = CByte(x) 'new var index #
+        vnum2 = x 'new var index #
 
         Try
-            xstr = ChVarBox.Items.Item(CInt(vnum2))
+            xstr = ChVarBox.Items.Item(vnum2)
             ChVar.Text = cleanx(xstr)
         Catch
             Palert("error in <ChVarBox>")
@@ -203,8 +203,6 @@ Partial Public Class Form1
         ' addel=0  means "NO action" : should not happen!
         ' addel=1 force ADD entry to Favorites list
         ' addel=2 force DELETE from Favorites 
-
-        Const overfmax As Byte = 30
 
         ' cc records whether an add or delete went through, and it decides the Save and Add button
         ' states at the end.
@@ -671,11 +669,11 @@ Partial Public Class Form1
                 dstr = ChHDbox.Text
                 err1 = False
 
-                q = CShort(csh0(vstr))
+                q = csh0(vstr)
                 ' A negative result is stored as "no number" and shown as "--". Values above 9999
                 ' are rejected before anything is stored.
                 If q < 0 Then vstr = "--" Else If q > 9999 Then err1 = True
-                r = CShort(csh0(dstr))
+                r = csh0(dstr)
                 If r < 0 Then dstr = "--" Else If r > 9999 Then err1 = True
 
                 If err1 Then actden("invalid channel number") : Exit Sub

@@ -7,7 +7,6 @@ Partial Public Class Form1
 
 #Region "--Form_Load"
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim xpt As Point
         DemoLab.Visible = DEMO
         ' These colors are copied from the designer settings before anything repaints. resetSrch
         ' and rstcolors restore srchbox from them.
@@ -85,10 +84,8 @@ Partial Public Class Form1
         '    enable the num boxes to be set to the true values
         ChSDbox.Enabled = True
         ChHDbox.Enabled = True
-        xpt = New Point(438, 148)
-        ChSDbox.Location = xpt
-        xpt = New Point(506, 148)
-        ChHDbox.Location = xpt
+        ChSDbox.Location = New Point(438, 148)
+        ChHDbox.Location = New Point(506, 148)
 
     End Sub
 #End Region
@@ -99,26 +96,18 @@ Partial Public Class Form1
                 ByVal sender As System.Object, _
                 ByVal e As System.EventArgs _
                 ) Handles IntroBox.Click
-        Dim xpt As Point
         IntroBox.Visible = False
-        xpt = New Point(120, 4)
-        versionLabel.Location = xpt
+        versionLabel.Location = New Point(120, 4)
         versionLabel.ForeColor = Color.DarkGray
-        xpt = New Point(264, 0)
-        DemoLab.Location = xpt
-        xpt = New Point(448, 408)
-        copyrt.Location = xpt
+        DemoLab.Location = New Point(264, 0)
+        copyrt.Location = New Point(448, 408)
     End Sub
     Private Sub IntroBox_Init()
-        Dim xpt As Point
         IntroBox.Visible = True
-        xpt = New Point(222, 310)
-        versionLabel.Location = xpt
+        versionLabel.Location = New Point(222, 310)
         versionLabel.ForeColor = Color.DarkRed
-        xpt = New Point(243, 330)
-        DemoLab.Location = xpt
-        xpt = New Point(172, 366)
-        copyrt.Location = xpt
+        DemoLab.Location = New Point(243, 330)
+        copyrt.Location = New Point(172, 366)
     End Sub
 #End Region
 
@@ -481,7 +470,7 @@ Partial Public Class Form1
     '   set cc=0 if denied, =1 if OK
     Private Sub actok(ByVal msg As String)
         ' cc is True only for OK. Cancel or closing the box gives False.
-        cc = CBool(MsgBox(msg, MsgBoxStyle.OkCancel, "Do you want to do this?") = MsgBoxResult.Ok)
+        cc = MsgBox(msg, MsgBoxStyle.OkCancel, "Do you want to do this?") = MsgBoxResult.Ok
 
     End Sub
 #End Region
