@@ -85,7 +85,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub MenuItemH3_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemH3.Click
+    Private Sub MenuItemH3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemH3.Click
         IntroBox_Init()
     End Sub
 
