@@ -62,9 +62,9 @@ Partial Public Class Form1
         Me.AddBton = New System.Windows.Forms.Button
         Me.ChLupLab = New System.Windows.Forms.Label
         Me.idLab = New System.Windows.Forms.Label
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.gmultLab = New System.Windows.Forms.Label
         Me.srchbox = New System.Windows.Forms.TextBox
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.srchLab = New System.Windows.Forms.Label
         Me.srchListBox = New System.Windows.Forms.ListBox
         Me.DverLab = New System.Windows.Forms.Label
         Me.FamLogo = New System.Windows.Forms.PictureBox
@@ -486,16 +486,16 @@ Partial Public Class Form1
         Me.idLab.Text = "Channel 88"
         Me.idLab.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label1
+        'gmultLab
         '
-        Me.Label1.Enabled = False
-        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(160, 328)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(120, 16)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "+in multiple categories"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.gmultLab.Enabled = False
+        Me.gmultLab.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.gmultLab.Location = New System.Drawing.Point(160, 328)
+        Me.gmultLab.Name = "gmultLab"
+        Me.gmultLab.Size = New System.Drawing.Size(120, 16)
+        Me.gmultLab.TabIndex = 0
+        Me.gmultLab.Text = "+in multiple categories"
+        Me.gmultLab.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'srchbox
         '
@@ -509,15 +509,15 @@ Partial Public Class Form1
         Me.srchbox.TabStop = False
         Me.srchbox.Text = ""
         '
-        'Label2
+        'srchLab
         '
-        Me.Label2.Enabled = False
-        Me.Label2.Location = New System.Drawing.Point(56, 358)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(72, 16)
-        Me.Label2.TabIndex = 0
-        Me.Label2.Text = "SEARCH"
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.srchLab.Enabled = False
+        Me.srchLab.Location = New System.Drawing.Point(56, 358)
+        Me.srchLab.Name = "srchLab"
+        Me.srchLab.Size = New System.Drawing.Size(72, 16)
+        Me.srchLab.TabIndex = 0
+        Me.srchLab.Text = "SEARCH"
+        Me.srchLab.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'srchListBox
         '
@@ -688,9 +688,9 @@ Partial Public Class Form1
         Me.Controls.Add(Me.FamLogo)
         Me.Controls.Add(Me.DverLab)
         Me.Controls.Add(Me.srchListBox)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.srchLab)
         Me.Controls.Add(Me.srchbox)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.gmultLab)
         Me.Controls.Add(Me.idLab)
         Me.Controls.Add(Me.ChLupLab)
         Me.Controls.Add(Me.AddBton)

@@ -31,7 +31,7 @@ Partial Public Class Form1
     Friend WithEvents MenuItemF3_1 As System.Windows.Forms.MenuItem
     Friend WithEvents NumLab As System.Windows.Forms.Label
     Friend WithEvents SDlab As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents gmultLab As System.Windows.Forms.Label
     Friend WithEvents CatNam As System.Windows.Forms.Label
     Friend WithEvents HDlab As System.Windows.Forms.Label
     Friend WithEvents CatBox As System.Windows.Forms.ListBox
@@ -39,7 +39,7 @@ Partial Public Class Form1
     Friend WithEvents SDnum As System.Windows.Forms.Label
     Friend WithEvents CatLab As System.Windows.Forms.Label
     Friend WithEvents MenuItemH3 As System.Windows.Forms.MenuItem
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents srchLab As System.Windows.Forms.Label
     Friend WithEvents NshoLab As System.Windows.Forms.Label
     Friend WithEvents MenuItemH2 As System.Windows.Forms.MenuItem
     Friend WithEvents NchLab As System.Windows.Forms.Label
